@@ -62,7 +62,7 @@ Partial Class Connect
         '
         'selDbDatabase
         '
-        Me.selDbDatabase.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.selDbDatabase.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         Me.selDbDatabase.FormattingEnabled = True
         Me.selDbDatabase.Location = New System.Drawing.Point(294, 178)
         Me.selDbDatabase.Name = "selDbDatabase"

@@ -55,7 +55,7 @@ Public Class Connect
             defaultConfig("Database") = dsXML.Tables("startup").Rows(0)("database").ToString()
             If defaultConfig("Username").Trim().Length > 0 Then
                 Dim domain() As String = defaultConfig("Username").Split("\"c)
-                defaultConfig("Username") = domain(0)
+                defaultConfig("Username") = domain(domain.Length - 1)
             End If
         Catch ex As Exception
         End Try
