@@ -43,7 +43,8 @@ Module Common
     Function GetDatabases(server As String, username As String, password As String, winAuth As Boolean) As List(Of String)
         Dim names As New List(Of String)
         For Each row As DataRow In Query(server, "", username, password, winAuth, "SELECT name FROM sys.databases ORDER BY name").Rows
-            If row("name").ToString().StartsWith(DatabasePrefix) Then names.Add(DbToName(row("name").ToString()))
+            Dim database As String = row("name").ToString()
+            If database.StartsWith(DatabasePrefix) Then names.Add(DbToName(database))
         Next
         Return names
     End Function
@@ -93,11 +94,15 @@ Module Common
     Private ReadOnly ParserFolder As String =
         Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InsERT\InsERT GT\Parsery\"
 
+    Private Function ParserFile(progId As String) As String
+        Return ParserFolder & progId & ".dll"
+    End Function
+
     ''' <summary>
     ''' Downloads the parser's file, replacing an older one only once the whole file has come.
     ''' </summary>
     Function InstallFile(source As String, progId As String) As Boolean
-        Dim target As String = ParserFolder & progId & ".dll"
+        Dim target As String = ParserFile(progId)
         Using client As New WebClient()
             Dim data As Byte() = client.DownloadData(source)
             Directory.CreateDirectory(ParserFolder)
@@ -107,7 +112,6 @@ Module Common
     End Function
 
     Sub RemoveFile(progId As String)
-        Dim target As String = ParserFolder & progId & ".dll"
-        If File.Exists(target) Then File.Delete(target)
+        If File.Exists(ParserFile(progId)) Then File.Delete(ParserFile(progId))
     End Sub
 End Module
