@@ -155,16 +155,19 @@ class Session(socketserver.StreamRequestHandler):
         self.run(params[0][1], {n[1:]: v for n, v in params[2:]}, True)
 
     def run(self, sql, params, proc):
+        end, more = (0xFF, 1) if proc else (0xFD, 0)  # inside a procedure: DONEINPROC, more to come
         try:
             self.db.execute('DELETE FROM sys.databases')
             self.db.executemany('INSERT INTO sys.databases VALUES (?)',
                                 [('master',)] + [(f[:-3],) for f in os.listdir(A.data) if f.endswith('.db')])
             cursor = self.db.execute(sql, params)
-            rows = cursor.fetchall() if cursor.description else []
-            reply = (columns(cursor.description, rows) if cursor.description else b'') + \
-                done(0xFF if proc else 0xFD, 0x11 if proc else 0x10, len(rows) if cursor.description else max(cursor.rowcount, 0))
+            if cursor.description:
+                rows = cursor.fetchall()
+                reply = columns(cursor.description, rows) + done(end, 0x10 | more, len(rows))
+            else:
+                reply = done(end, 0x10 | more, max(cursor.rowcount, 0))
         except sqlite3.Error as e:
-            reply = error(50000, 16, str(e)) + done(0xFF if proc else 0xFD, 0x03 if proc else 0x02)
+            reply = error(50000, 16, str(e)) + done(end, 0x02 | more)
         self.send(reply + (b'\x79' + struct.pack('<i', 0) + done(0xFE, 0) if proc else b''))
 
 
