@@ -112,6 +112,7 @@ Module Common
     End Function
 
     Sub RemoveFile(progId As String)
-        If File.Exists(ParserFile(progId)) Then File.Delete(ParserFile(progId))
+        Dim target As String = ParserFile(progId)
+        If File.Exists(target) Then File.Delete(target)
     End Sub
 End Module

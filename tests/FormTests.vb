@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-' The Connect dialog as the program shows it: needs a display (xvfb-run) and the SQL Server stand-in.
+' The Connect dialog as the program shows it: needs a display (Xvfb, as .ci/run starts it) and the SQL Server stand-in.
 Public Class ConnectTests
 
     Shared ReadOnly SettingsFile As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "/InsERT/InsERT GT/Subiekt.xml"
