@@ -74,6 +74,7 @@ Public Class Connect
         ' Rebinding the list clears the selection, so the previous choice is restored only if the
         ' server still lists it.
         selDbDatabase.DataSource = Common.GetDatabases(txtDbServer.Text, txtDbUsername.Text, txtDbPassword.Text, chkDbWindowsAuth.Checked)
+        If Err.Number <> 0 Then MsgBox("Nie można pobrać listy podmiotów: " + Err.Description, MsgBoxStyle.Critical)
         If selDbDatabase.Items.Contains(current) Then
             selDbDatabase.Text = current
         End If

@@ -27,12 +27,27 @@ Public Class ConnectTests
             c.Show()
             c.txtDbServer.Text = "127.0.0.1"
             c.txtDbUsername.Text = "sa"
+            Dim openList As Action = Sub() GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c.selDbDatabase, {EventArgs.Empty})
+
+            ' A wrong password shows a message box, which the timer, ticking in its modal loop, closes.
+            c.txtDbPassword.Text = "wrong"
+            Dim message As Form = Nothing
+            Using closer As New Timer With {.Interval = 200, .Enabled = True}
+                AddHandler closer.Tick, Sub()
+                                            Dim shown As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f IsNot c)
+                                            If shown IsNot Nothing Then message = shown : shown.Close()
+                                        End Sub
+                openList()
+            End Using
+            Assert.NotNull(message)
+            Assert.Empty(c.selDbDatabase.Items)
+
             c.txtDbPassword.Text = "demo"
             c.btnLogin.PerformClick()
             Assert.Equal(DialogResult.None, c.DialogResult)
 
             c.selDbDatabase.Text = "Hurtownia"
-            GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c.selDbDatabase, {EventArgs.Empty})
+            openList()
             Assert.Equal({"Demo", "Hurtownia"}, c.selDbDatabase.Items.Cast(Of String))
             Assert.Equal("Hurtownia", c.selDbDatabase.Text)
             c.btnLogin.PerformClick()
