@@ -29,16 +29,16 @@ Public Class Connect
     ''' is missing, and any value read before a failure is kept.
     ''' </summary>
     Function DiscoverInsertConfig()
-        Dim defaultConfig As New Dictionary(Of String, String)
-        defaultConfig.Add("Server", "")
-        defaultConfig.Add("Username", "")
-        defaultConfig.Add("Database", "")
+        Dim config As New Dictionary(Of String, String)
+        config.Add("Server", "")
+        config.Add("Username", "")
+        config.Add("Database", "")
 
         Try
             Dim configFile As String =
         Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\InsERT\InsERT GT\Subiekt.xml"
             If Not File.Exists(configFile) Then
-                Return defaultConfig
+                Return config
             End If
             Dim xmlDoc As New XmlDocument()
             Dim dsXML As New DataSet()
@@ -50,16 +50,16 @@ Public Class Connect
 
             ' Only the first "startup" row is read. A missing table or row throws and is swallowed
             ' by the catch below.
-            defaultConfig("Server") = dsXML.Tables("startup").Rows(0)("sql_server").ToString()
-            defaultConfig("Username") = loginXml(0).InnerText
-            defaultConfig("Database") = dsXML.Tables("startup").Rows(0)("database").ToString()
-            If defaultConfig("Username").Trim().Length > 0 Then
-                Dim domain() As String = defaultConfig("Username").Split("\"c)
-                defaultConfig("Username") = domain(domain.Length - 1)
+            config("Server") = dsXML.Tables("startup").Rows(0)("sql_server").ToString()
+            config("Username") = loginXml(0).InnerText
+            config("Database") = dsXML.Tables("startup").Rows(0)("database").ToString()
+            If config("Username").Trim().Length > 0 Then
+                Dim loginParts() As String = config("Username").Split("\"c)
+                config("Username") = loginParts(loginParts.Length - 1)
             End If
         Catch ex As Exception
         End Try
-        Return defaultConfig
+        Return config
     End Function
 
     Private Sub selDbDatabase_SelectedIndexChanged(sender As Object, e As EventArgs) Handles selDbDatabase.SelectedIndexChanged
