@@ -27,8 +27,8 @@ Public Class Installer
             lblUsername.Text = Username
             lblDatabase.Text = Common.DbToName(Database)
             lblNIP.Text = Common.GetNIP(Server, Database, Username, Password, WinAuth)
-            ' Only the designer columns are shown, so Cells(0) stays Id and Cells(2) stays ProgId
-            ' for the remove and update handlers.
+            ' Only the designer columns are shown; the hidden colId and colProgId give the remove
+            ' and update handlers the parser's Id and ProgId.
             dgvInstalled.AutoGenerateColumns = False
             dgvInstalled.DataSource = Common.GetInstalledParsers(Server, Database, Username, Password, WinAuth)
         Else
@@ -105,10 +105,10 @@ Public Class Installer
     Private Sub btnRemove_Click(sender As Object, e As EventArgs) Handles btnRemove.Click
         Try
             If dgvInstalled.SelectedRows.Count = 0 Then Exit Sub
-            Dim id As Integer = dgvInstalled.SelectedRows(0).Cells(0).Value
+            Dim id As Integer = dgvInstalled.SelectedRows(0).Cells(colId.Index).Value
             ' The file is removed before the SQL row, so if RemoveFile throws, the row stays and
             ' still appears after the refresh.
-            Common.RemoveFile(dgvInstalled.SelectedRows(0).Cells(2).Value.ToString())
+            Common.RemoveFile(dgvInstalled.SelectedRows(0).Cells(colProgId.Index).Value.ToString())
             Common.RemoveSQL(Server, Database, Username, Password, WinAuth, id)
             MsgBox("Parser usunięty!", MsgBoxStyle.Information)
         Catch ex As Exception
@@ -120,8 +120,7 @@ Public Class Installer
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         Try
             If dgvInstalled.SelectedRows.Count = 0 Then Exit Sub
-            Dim id As Integer = dgvInstalled.SelectedRows(0).Cells(0).Value
-            Dim progId As String = dgvInstalled.SelectedRows(0).Cells(2).Value.ToString()
+            Dim progId As String = dgvInstalled.SelectedRows(0).Cells(colProgId.Index).Value.ToString()
             Dim nvc As Specialized.NameValueCollection = HttpUtility.ParseQueryString(String.Empty)
             nvc.Add("id", progId)
             nvc.Add("unit", Environment.MachineName)
